@@ -1,0 +1,5 @@
+Imports System.Windows
+
+Public Interface IDialog
+    Function ShowMyDialog() As Boolean
+End Interface

@@ -1,0 +1,45 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Microsoft.Toolkit.Mvvm.Input
+Imports Microsoft.Win32
+
+Module Mod_Public
+
+
+    ''' <summary>
+    ''' Folder of the running executable; the error log is written here.
+    ''' </summary>
+    Public sAppPath As String = Application.StartupPath
+    Public _textData As New TextData
+    Public cTextDataVM As New TextDataViewModel
+    Public Function ReadTextLines(ByVal FileName As String) As String
+        Dim FileIO As FileInfo
+
+        FileIO = New FileInfo(FileName)
+        ' Stays Nothing for an empty file or when reading fails.
+        ReadTextLines = Nothing
+        Try
+            If FileIO.Length > 0 Then
+                Using sDR = New StreamReader(FileName)
+                    Dim Inhalt As String = sDR.ReadToEnd()
+                    Inhalt = Replace(Inhalt, " " & vbCrLf, vbCrLf)
+                    Inhalt = Replace(Inhalt, " " & vbTab, "")
+                    ' Line feeds are dropped before carriage returns are expanded, so "a" CR
+                    ' LF "b" becomes "a" CR "b" and then "a" CR LF "b" again.
+                    Inhalt = Replace(Inhalt, Chr(10), "")
+                    Inhalt = Replace(Inhalt, Chr(13), vbCrLf)
+                    Inhalt = Replace(Inhalt, vbCrLf & vbCrLf & vbCrLf, vbCrLf)
+                    Inhalt = Trim(Inhalt)
+                    Inhalt = Inhalt.Replace(Environment.NewLine + Environment.NewLine, Environment.NewLine)
+                    ReadTextLines = Inhalt
+                    Exit Function
+                End Using
+            End If
+
+        Catch Exception As Exception
+            MsgBox("The file could not be read: " & vbCrLf & Exception.Message)
+        End Try
+    End Function
+
+
+End Module
