@@ -13,14 +13,14 @@ Public Class AppForm
 	Private WithEvents MyRibbonUserControl As New UserControlRibbonWPF
 	Public ReadOnly Property CloseCommand As ICommand
 		Get
-			Return New Microsoft.Toolkit.Mvvm.Input.RelayCommand(AddressOf CloseMe)
+			Return New CommunityToolkit.Mvvm.Input.RelayCommand(AddressOf CloseMe)
 		End Get
 	End Property
 	Private Sub CloseMe()
 		' Application.Exit still raises the form's Closing event, so the QAT state is saved.
 		System.Windows.Forms.Application.Exit()
 	End Sub
-	Private Sub ContextMenuIsClosing()
+	Private Sub ContextMenuIsClosing() Handles MyRibbonUserControl.ContextMenuClosing
 		Try
 			'Store state of RibbonWPF. Needed to set proper size of SplitContainer1
 			blnIsMinimized = cTextDataVM.MyRibbonWPF.IsMinimized
@@ -39,7 +39,7 @@ Public Class AppForm
 		' Each dialog view model is created once here and shared as a singleton.
 		Try
 			'Create an instance of the ServiceProvider and configuring the needed services for dependency injection.
-			Microsoft.Toolkit.Mvvm.DependencyInjection.Ioc.Default.ConfigureServices(
+			CommunityToolkit.Mvvm.DependencyInjection.Ioc.Default.ConfigureServices(
 						  New ServiceCollection().AddSingleton(Of IMsgBoxService, MsgBoxService).
 						  AddSingleton(Of IDialog)(New DialogVM).
 						  AddSingleton(Of IOpenFileDlgVM)(New OpenFileDlgVM).
@@ -56,6 +56,8 @@ Public Class AppForm
 			' placed in ElementHost1. Being WithEvents, the handlers then follow the ribbon the
 			' user actually sees.
 			Me.MyRibbonUserControl = CType(Me.ElementHost1.Child, UserControlRibbonWPF)
+			Me.MyRibbonUserControl.AppCmdClose.Command = Me.CloseCommand
+			Me.MyRibbonUserControl.AppCmdCloseQAT.Command = Me.CloseCommand
 
 			'Hide buttons in QAT according to last user settings:
 			If My.Settings.AppCmdNewQAT_Visible = False Then
@@ -79,7 +81,7 @@ Public Class AppForm
 	Private Sub AppForm_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
 		Try
 			'Read Log file content to Log RichtextBOx:
-			If System.IO.File.Exists(sAppPath & "\Log.txt") Then Me.LogRichTextBox.Text = ReadTextLines("Log.txt")
+			If System.IO.File.Exists(sAppPath & "\Log.txt") Then Me.LogRichTextBox.Text = ReadTextLines(sAppPath & "\Log.txt")
 
 			With Me.MyRibbonUserControl
 				'Set ribbon status:

@@ -1,4 +1,4 @@
-Imports Microsoft.Toolkit.Mvvm.Input
+Imports CommunityToolkit.Mvvm.Input
 Imports System.Windows
 Imports System.Windows.Forms
 

@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Windows.Forms
-Imports Microsoft.Toolkit.Mvvm.Input
+Imports CommunityToolkit.Mvvm.Input
 Imports Microsoft.Win32
 
 Module Mod_Public

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Windows.Forms
-Imports Microsoft.Toolkit.Mvvm.Input
+Imports CommunityToolkit.Mvvm.Input
 
 Public Class OpenFileDlgVM
     Implements IOpenFileDlgVM

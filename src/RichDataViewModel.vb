@@ -4,10 +4,10 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Resources
 Imports System.Windows.Input
-Imports Microsoft.Toolkit.Mvvm.ComponentModel
-Imports Microsoft.Toolkit.Mvvm.DependencyInjection
-Imports Microsoft.Toolkit.Mvvm.Input
-Imports Microsoft.Toolkit.Mvvm.Messaging
+Imports CommunityToolkit.Mvvm.ComponentModel
+Imports CommunityToolkit.Mvvm.DependencyInjection
+Imports CommunityToolkit.Mvvm.Input
+Imports CommunityToolkit.Mvvm.Messaging
 
 ''' <summary>
 ''' Ribbon command targets for the active RichTextBox. Inheriting ObservableRecipient supplies the

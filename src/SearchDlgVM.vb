@@ -15,8 +15,8 @@ Public Class SearchDlgVM
                 Dim iTextLen As Integer = .ActiveRichTextBox.TextLength
                 ' Starts a whole-word search at each position, colouring every match red on
                 ' yellow.
-                For i = 1 To iTextLen
-                    .ActiveRichTextBox.Find(sFindString.Trim, i, RichTextBoxFinds.WholeWord) 'works not right
+                For i = 0 To iTextLen
+                    .ActiveRichTextBox.Find(sFindString.Trim, i, RichTextBoxFinds.WholeWord)
                     .ActiveRichTextBox.SelectionColor = Color.Red
                     .ActiveRichTextBox.SelectionBackColor = Color.Yellow
                 Next i

@@ -1,7 +1,7 @@
 Imports System.ComponentModel.Design
 Imports System.IO
 Imports System.Windows
-Imports Microsoft.Toolkit.Mvvm.DependencyInjection
+Imports CommunityToolkit.Mvvm.DependencyInjection
 
 Public Class UserControlRibbonWPF
 
