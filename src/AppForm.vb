@@ -17,7 +17,7 @@ Public Class AppForm
 		End Get
 	End Property
 	Private Sub CloseMe()
-		' Application.Exit still raises the form's Closing event, so the QAT state is saved.
+		' Application.Exit raises FormClosing (not the obsolete Closing), so the QAT state is saved.
 		System.Windows.Forms.Application.Exit()
 	End Sub
 	Private Sub ContextMenuIsClosing() Handles MyRibbonUserControl.ContextMenuClosing
@@ -85,7 +85,7 @@ Public Class AppForm
 
 			With Me.MyRibbonUserControl
 				'Set ribbon status:
-				blnIsMinimized = cTextDataVM.RibbonSizeIsMinimized
+				Me.UserControlWPFisMinimized = cTextDataVM.RibbonSizeIsMinimized
 
 				'Activate ribbon:
 				.TabHelp.IsEnabled = True
@@ -160,7 +160,7 @@ Public Class AppForm
 	End Sub
 
 	'Setings for QAT:
-	Private Sub AppForm_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+	Private Sub AppForm_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		'Save hide/show status of Ribbon QAT
 		Try
 			' A QAT button that is not loaded is treated as hidden by the user. Load reads these

@@ -5,8 +5,8 @@ Imports System.Windows.Forms
 Public Class DialogVM
     Implements IDialog
     Public Function ShowMyDialog() As Boolean Implements IDialog.ShowMyDialog
-        ' Shows the WinForms dialog modally and returns once it is closed.
-        Return CBool(My.Forms.WinFormDialog.ShowDialog())
+        ' Shows the WinForms dialog modally; True only when it was closed with OK.
+        Return My.Forms.WinFormDialog.ShowDialog() = DialogResult.OK
 
     End Function
 

@@ -24,9 +24,9 @@ Module Mod_Public
                     Dim Inhalt As String = sDR.ReadToEnd()
                     Inhalt = Replace(Inhalt, " " & vbCrLf, vbCrLf)
                     Inhalt = Replace(Inhalt, " " & vbTab, "")
-                    ' Line feeds are dropped before carriage returns are expanded, so "a" CR
-                    ' LF "b" becomes "a" CR "b" and then "a" CR LF "b" again.
-                    Inhalt = Replace(Inhalt, Chr(10), "")
+                    ' CR LF and bare line feeds become CR first, then every CR is expanded, so
+                    ' CR LF, CR and LF line endings all end up as CR LF.
+                    Inhalt = Replace(Replace(Inhalt, vbCrLf, vbCr), vbLf, vbCr)
                     Inhalt = Replace(Inhalt, Chr(13), vbCrLf)
                     Inhalt = Replace(Inhalt, vbCrLf & vbCrLf & vbCrLf, vbCrLf)
                     Inhalt = Trim(Inhalt)

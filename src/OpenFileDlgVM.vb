@@ -49,7 +49,7 @@ Public Class OpenFileDlgVM
 
                     ' Marks the freshly loaded content as unchanged.
                     Mod_Public._textData.ActiveRichTextBox.Modified = False
-                    oInput.Title = "Editor: " + sTmp.ToString
+                    My.Forms.AppForm.Text = "Editor: " + sTmp.ToString
                 Else
                     If Mod_Public._textData.ActiveTextBox IsNot Nothing Then
                         Dim sTmp As String = oInput.FileName

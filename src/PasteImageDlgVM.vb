@@ -23,8 +23,10 @@ Public Class PasteImageDlgVM
                     'replace drawing on clipboard copy image
                     bmp = New Bitmap(sImageFile)
                     ' The picture goes in through the clipboard, so whatever the clipboard
-                    ' held before is replaced.
-                    Clipboard.SetDataObject(bmp)
+                    ' held before is replaced. It is copied there, so the bitmap and its file
+                    ' can be released at once.
+                    Clipboard.SetDataObject(bmp, True)
+                    bmp.Dispose()
 
                     'paste image into active RichTextBox
 

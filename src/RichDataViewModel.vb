@@ -160,6 +160,8 @@ Public Class RichDataViewModel
 
         If _textData.ActiveRichTextBox IsNot Nothing Then
             Dim cf As Font = _textData.ActiveRichTextBox.SelectionFont
+            ' A selection that spans several fonts has no SelectionFont; it is left as it is.
+            If cf Is Nothing Then Return
             Dim nFontStyle As FontStyle
             ' In VB, CInt(True) is -1, so -CInt(flag) is 1 or 0 and each term adds its style bit
             ' or nothing. Example: for a bold and underlined selection this gives 0*1 + 0*2 + 1*4
@@ -185,6 +187,7 @@ Public Class RichDataViewModel
 
             If .ActiveRichTextBox IsNot Nothing Then
                 Dim cf As Font = .ActiveRichTextBox.SelectionFont
+                If cf Is Nothing Then Return
                 Dim nFontStyle As FontStyle
                 nFontStyle = ((CType(-CInt(Not cf.Italic), Integer)) * CType(FontStyle.Italic, Integer))
                 nFontStyle = nFontStyle + ((CType(-CInt(cf.Bold), Integer)) * CType(FontStyle.Bold, Integer))
@@ -206,6 +209,7 @@ Public Class RichDataViewModel
 
             If .ActiveRichTextBox IsNot Nothing Then
                 Dim cf As Font = .ActiveRichTextBox.SelectionFont
+                If cf Is Nothing Then Return
                 Dim nFontStyle As FontStyle
                 nFontStyle = ((CType(-CInt(Not cf.Underline), Integer)) * CType(FontStyle.Underline, Integer))
                 nFontStyle = nFontStyle + ((CType(-CInt(cf.Bold), Integer)) * CType(FontStyle.Bold, Integer))
@@ -331,6 +335,7 @@ Public Class RichDataViewModel
     ''' </summary>
     Private Sub BulletsRibbonButton_Click()
         With _textData
+            If .ActiveRichTextBox Is Nothing Then Return
             If .ActiveRichTextBox.BulletIndent = 15 Then
                 .ActiveRichTextBox.BulletIndent = 0
                 .ActiveRichTextBox.SelectionBullet = False

@@ -16,15 +16,17 @@ Public Class SearchDlgVM
                 ' Starts a whole-word search at each position, colouring every match red on
                 ' yellow.
                 For i = 0 To iTextLen
-                    .ActiveRichTextBox.Find(sFindString.Trim, i, RichTextBoxFinds.WholeWord)
-                    .ActiveRichTextBox.SelectionColor = Color.Red
-                    .ActiveRichTextBox.SelectionBackColor = Color.Yellow
+                    ' Find returns -1 and leaves the selection as it is when there is no hit.
+                    If .ActiveRichTextBox.Find(sFindString.Trim, i, RichTextBoxFinds.WholeWord) >= 0 Then
+                        .ActiveRichTextBox.SelectionColor = Color.Red
+                        .ActiveRichTextBox.SelectionBackColor = Color.Yellow
+                    End If
                 Next i
                 'now make the count by comparing every word
-                For i = 1 To (.ActiveRichTextBox.Text.Split({" "c}).Length) - 1
-                    ' Words are split on single spaces and lower-cased before comparing; the
-                    ' search term itself is only trimmed.
-                    If .ActiveRichTextBox.Text.Split({" "c})(i).Trim.ToLower = sFindString.Trim Then
+                For i = 0 To (.ActiveRichTextBox.Text.Split({" "c}).Length) - 1
+                    ' Words are split on single spaces; word and term are trimmed and lower-cased
+                    ' before comparing.
+                    If .ActiveRichTextBox.Text.Split({" "c})(i).Trim.ToLower = sFindString.Trim.ToLower Then
                         count = count + 1
                     End If
                 Next i
@@ -32,7 +34,7 @@ Public Class SearchDlgVM
                 MessageBox.Show("Search dummy")
             End If
         End With
-
-
+        ' True when the term stands as a word in the text.
+        Return count > 0
     End Function
 End Class
