@@ -166,9 +166,9 @@ Public Class RichDataViewModel
             ' In VB, CInt(True) is -1, so -CInt(flag) is 1 or 0 and each term adds its style bit
             ' or nothing. Example: for a bold and underlined selection this gives 0*1 + 0*2 + 1*4
             ' = 4, which is underline only.
-            nFontStyle = ((CType(-CInt(Not cf.Bold), Integer)) * CType(FontStyle.Bold, Integer))
-            nFontStyle = nFontStyle + ((CType(-CInt(cf.Italic), Integer)) * CType(FontStyle.Italic, Integer))
-            nFontStyle = nFontStyle + ((CType(-CInt(cf.Underline), Integer)) * CType(FontStyle.Underline, Integer))
+            nFontStyle = -CInt(Not cf.Bold) * FontStyle.Bold
+            nFontStyle = nFontStyle + (-CInt(cf.Italic) * FontStyle.Italic)
+            nFontStyle = nFontStyle + (-CInt(cf.Underline) * FontStyle.Underline)
             _textData.ActiveRichTextBox.SelectionFont = New Font(cf.FontFamily, cf.Size, nFontStyle)
         End If
 
@@ -189,9 +189,9 @@ Public Class RichDataViewModel
                 Dim cf As Font = .ActiveRichTextBox.SelectionFont
                 If cf Is Nothing Then Return
                 Dim nFontStyle As FontStyle
-                nFontStyle = ((CType(-CInt(Not cf.Italic), Integer)) * CType(FontStyle.Italic, Integer))
-                nFontStyle = nFontStyle + ((CType(-CInt(cf.Bold), Integer)) * CType(FontStyle.Bold, Integer))
-                nFontStyle = nFontStyle + ((CType(-CInt(cf.Underline), Integer)) * CType(FontStyle.Underline, Integer))
+                nFontStyle = -CInt(Not cf.Italic) * FontStyle.Italic
+                nFontStyle = nFontStyle + (-CInt(cf.Bold) * FontStyle.Bold)
+                nFontStyle = nFontStyle + (-CInt(cf.Underline) * FontStyle.Underline)
                 .ActiveRichTextBox.SelectionFont = New Font(cf.FontFamily, cf.Size, nFontStyle)
             End If
 
@@ -211,9 +211,9 @@ Public Class RichDataViewModel
                 Dim cf As Font = .ActiveRichTextBox.SelectionFont
                 If cf Is Nothing Then Return
                 Dim nFontStyle As FontStyle
-                nFontStyle = ((CType(-CInt(Not cf.Underline), Integer)) * CType(FontStyle.Underline, Integer))
-                nFontStyle = nFontStyle + ((CType(-CInt(cf.Bold), Integer)) * CType(FontStyle.Bold, Integer))
-                nFontStyle = nFontStyle + ((CType(-CInt(cf.Italic), Integer)) * CType(FontStyle.Italic, Integer))
+                nFontStyle = -CInt(Not cf.Underline) * FontStyle.Underline
+                nFontStyle = nFontStyle + (-CInt(cf.Bold) * FontStyle.Bold)
+                nFontStyle = nFontStyle + (-CInt(cf.Italic) * FontStyle.Italic)
                 .ActiveRichTextBox.SelectionFont = New Font(cf.FontFamily, cf.Size, nFontStyle)
             End If
 
@@ -404,18 +404,18 @@ Public Class RichDataViewModel
     ''' in Ioc.Default before the button is used.
     ''' </summary>
     Private Sub FontDlg()
-        Dim IFontDlg = Ioc.Default.GetService(Of IFontDlgVM)()
-        IFontDlg.FontDlg()
+        Dim svc = Ioc.Default.GetService(Of IFontDlgVM)()
+        svc.FontDlg()
     End Sub
 
     Private Sub SearchDialog()
-        Dim IsearchDlg = Ioc.Default.GetService(Of ISearchDlgVM)()
-        IsearchDlg.SearchDlg()
+        Dim svc = Ioc.Default.GetService(Of ISearchDlgVM)()
+        svc.SearchDlg()
     End Sub
 
     Private Sub InsertImageDlg()
        
-        Dim IimageDlg = Ioc.Default.GetService(Of IPasteImageDlgVM)()
-        IimageDlg.PasteImageDlg()
+        Dim svc = Ioc.Default.GetService(Of IPasteImageDlgVM)()
+        svc.PasteImageDlg()
     End Sub
 End Class

@@ -64,13 +64,13 @@ Public Class TextDataViewModel
     End Property
 
     Private Sub OpenFileDlg()
-        Dim IOpenFileDlg = Ioc.Default.GetService(Of IOpenFileDlgVM)()
-        IOpenFileDlg.OpenFileDlg()
+        Dim svc = Ioc.Default.GetService(Of IOpenFileDlgVM)()
+        svc.OpenFileDlg()
     End Sub
 
     Private Sub SaveAsFileDlg()
-        Dim ISaveAsFileDlg = Ioc.Default.GetService(Of ISaveAsFileDlgVM)()
-        ISaveAsFileDlg.SaveAsFileDlg()
+        Dim svc = Ioc.Default.GetService(Of ISaveAsFileDlgVM)()
+        svc.SaveAsFileDlg()
     End Sub
 
     ''' <summary>
