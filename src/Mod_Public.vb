@@ -13,13 +13,13 @@ Module Mod_Public
     Public _textData As New TextData
     Public cTextDataVM As New TextDataViewModel
     Public Function ReadTextLines(ByVal FileName As String) As String
-        Dim FileIO As FileInfo
+        Dim oFile As FileInfo
 
-        FileIO = New FileInfo(FileName)
+        oFile = New FileInfo(FileName)
         ' Stays Nothing for an empty file or when reading fails.
         ReadTextLines = Nothing
         Try
-            If FileIO.Length > 0 Then
+            If oFile.Length > 0 Then
                 Using sDR = New StreamReader(FileName)
                     Dim Inhalt As String = sDR.ReadToEnd()
                     Inhalt = Replace(Inhalt, " " & vbCrLf, vbCrLf)
@@ -27,7 +27,7 @@ Module Mod_Public
                     ' CR LF and bare line feeds become CR first, then every CR is expanded, so
                     ' CR LF, CR and LF line endings all end up as CR LF.
                     Inhalt = Replace(Replace(Inhalt, vbCrLf, vbCr), vbLf, vbCr)
-                    Inhalt = Replace(Inhalt, Chr(13), vbCrLf)
+                    Inhalt = Replace(Inhalt, vbCr, vbCrLf)
                     Inhalt = Replace(Inhalt, vbCrLf & vbCrLf & vbCrLf, vbCrLf)
                     Inhalt = Trim(Inhalt)
                     Inhalt = Inhalt.Replace(Environment.NewLine + Environment.NewLine, Environment.NewLine)
@@ -36,8 +36,8 @@ Module Mod_Public
                 End Using
             End If
 
-        Catch Exception As Exception
-            MsgBox("The file could not be read: " & vbCrLf & Exception.Message)
+        Catch ex As Exception
+            MsgBox("The file could not be read: " & vbCrLf & ex.Message)
         End Try
     End Function
 

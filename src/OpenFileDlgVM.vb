@@ -24,14 +24,14 @@ Public Class OpenFileDlgVM
             If oInput.FileName = "" Then
 
             Else
-                Dim sFileName As String
-                sFileName = Path.GetExtension(oInput.FileName)
+                Dim sExtension As String
+                sExtension = Path.GetExtension(oInput.FileName)
                 ' Upper-casing lets .rtf, .Rtf and .RTF all match.
-                sFileName = sFileName.ToUpper
+                sExtension = sExtension.ToUpper
                 If Mod_Public._textData.ActiveRichTextBox IsNot Nothing Then
                     ' The extension alone picks the format; every other file is read as plain
                     ' text.
-                    If sFileName = ".RTF" Then
+                    If sExtension = ".RTF" Then
 
                         'load rtf format
                         Mod_Public._textData.ActiveRichTextBox.LoadFile(oInput.FileName, RichTextBoxStreamType.RichText)
@@ -45,14 +45,11 @@ Public Class OpenFileDlgVM
                         Mod_Public._textData.ActiveRichTextBox.SelectionLength = 0
                     End If
 
-                    Dim sTmp As String = oInput.FileName
-
                     ' Marks the freshly loaded content as unchanged.
                     Mod_Public._textData.ActiveRichTextBox.Modified = False
-                    My.Forms.AppForm.Text = "Editor: " + sTmp.ToString
+                    My.Forms.AppForm.Text = "Editor: " + oInput.FileName
                 Else
                     If Mod_Public._textData.ActiveTextBox IsNot Nothing Then
-                        Dim sTmp As String = oInput.FileName
                         Mod_Public._textData.ActiveTextBox.Text = ReadTextLines(oInput.FileName)
                     End If
                 End If
