@@ -23,9 +23,7 @@ Public Class AppForm
 	Private Sub ContextMenuIsClosing() Handles MyRibbonUserControl.ContextMenuClosing
 		Try
 			'Store state of RibbonWPF. Needed to set proper size of SplitContainer1
-			blnIsMinimized = cTextDataVM.MyRibbonWPF.IsMinimized
-			' Assigning the property, not just the field, triggers the resize.
-			Me.UserControlWPFisMinimized = blnIsMinimized
+			Me.UserControlWPFisMinimized = cTextDataVM.MyRibbonWPF.IsMinimized
 		Catch ex As Exception
 			'In case of error write it to the log file:
 			System.IO.File.AppendAllText(sAppPath & "\Log.txt", ControlChars.NewLine & Now.ToString & "; " & ex.ToString)
@@ -159,7 +157,7 @@ Public Class AppForm
 		End Try
 	End Sub
 
-	'Setings for QAT:
+	'Settings for QAT:
 	Private Sub AppForm_Closing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 		'Save hide/show status of Ribbon QAT
 		Try
@@ -194,7 +192,7 @@ Public Class AppForm
 		End Try
 	End Sub
 
-	'Shorcuts on Winform:
+	'Shortcuts on Winform:
 	Private Sub AppForm_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 		' KeyPreview is on, so the form sees these keys before the focused control. Only the
 		' active box is cleared.

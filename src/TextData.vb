@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class TextData
 
-    Private _NotifyTest As RibbonTextBox
+    Private _NotifyTestbox As RibbonTextBox
     Private _ActiveTextBox As TextBox
     ''' <summary>
     ''' Declared WithEvents, so assigning through ActiveRichTextBox moves any Handles-bound handlers
@@ -39,10 +39,10 @@ Public Class TextData
 
     Public Property NotifyTestbox() As RibbonTextBox
         Get
-            Return _NotifyTest
+            Return _NotifyTestbox
         End Get
         Set(ByVal value As RibbonTextBox)
-            _NotifyTest = value
+            _NotifyTestbox = value
         End Set
     End Property
 
